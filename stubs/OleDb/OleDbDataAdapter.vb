@@ -1,0 +1,1 @@
+' Stand-in: placeholder, filled by the ADODB work.
