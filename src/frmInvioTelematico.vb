@@ -161,7 +161,7 @@ errGestione:
                             aCampi(11) = FormattaStringaCPosizionali(Rs1.Fields("SESSO").Value, 1, "AN") 'Maschio o femmina
                             aCampi(12) = FormattaStringaCPosizionali(Rs1.Fields("DATANASCITA").Value, 8, "DT") 'Data nascita
                             aCampi(13) = FormattaStringaCPosizionali(Rs1.Fields("COMUNENASCITA").Value, 40, "AN")  'comune nascita
-                            aCampi(14) = FormattaStringaCPosizionali(Rs1.Fields("PRNASCITA").Value, 2, "PN")  'Pr nascita
+                            aCampi(14) = FormattaStringaCPosizionali(Rs1.Fields("PROVINCIANASCITA").Value, 2, "PN")  'Pr nascita
                         Else
                             aCampi(6) = FormattaStringaCPosizionali(Rs1.Fields("RS").Value, 60, "AN") 'rs
                             aCampi(7) = FormattaStringaCPosizionali(Rs1.Fields("COMUNE").Value, 40, "AN") 'comune
@@ -323,7 +323,7 @@ errGestione:
                             aCampi(11) = FormattaStringaCPosizionali(Rs1.Fields("SESSO").Value, 1, "AN") 'Maschio o femmina
                             aCampi(12) = FormattaStringaCPosizionali(Rs1.Fields("DATANASCITA").Value, 8, "DT") 'Data nascita
                             aCampi(13) = FormattaStringaCPosizionali(Rs1.Fields("COMUNENASCITA").Value, 40, "AN")  'comune nascita
-                            aCampi(14) = FormattaStringaCPosizionali(Rs1.Fields("PRNASCITA").Value, 2, "PN")  'Pr nascita
+                            aCampi(14) = FormattaStringaCPosizionali(Rs1.Fields("PROVINCIANASCITA").Value, 2, "PN")  'Pr nascita
                         Else
                             aCampi(6) = FormattaStringaCPosizionali(Rs1.Fields("RS").Value, 60, "AN") 'rs
                             aCampi(7) = FormattaStringaCPosizionali(Rs1.Fields("COMUNE").Value, 40, "AN") 'comune

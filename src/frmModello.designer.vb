@@ -70,6 +70,8 @@ Partial Class frmModello
         Me.UiCommand1 = New Janus.Windows.UI.CommandBars.UICommand("Informazioni Su...")
         Me.MenuAbout = New Janus.Windows.UI.CommandBars.UICommand("MenuAbout")
         Me.UiCommand3 = New Janus.Windows.UI.CommandBars.UICommand("Informazioni Su...")
+        Me.cmdControllaAggiornamenti1 = New Janus.Windows.UI.CommandBars.UICommand("Controlla Aggiornamenti")
+        Me.cmdControllaAggiornamenti = New Janus.Windows.UI.CommandBars.UICommand("Controlla Aggiornamenti")
         Me.cmdInviaFile = New Janus.Windows.UI.CommandBars.UICommand("cmdInviaFile")
         Me.UiCommand8 = New Janus.Windows.UI.CommandBars.UICommand("Importa Elenchi da File CSV")
         Me.cmdStampaLista = New Janus.Windows.UI.CommandBars.UICommand("cmdStampaLista")
@@ -173,7 +175,7 @@ Partial Class frmModello
         Me.uiCommandManagerStandard.BuiltInTextsData = "<LocalizableData ID=""LocalizableStrings"" Collection=""true""><AddRemoveButtons>Ag" & _
     "giungi Rimuovi bottoni</AddRemoveButtons></LocalizableData>"
         Me.uiCommandManagerStandard.CommandBars.AddRange(New Janus.Windows.UI.CommandBars.UICommandBar() {Me.UiCommandBarMenu, Me.UiCommandBarBottoni})
-        Me.uiCommandManagerStandard.Commands.AddRange(New Janus.Windows.UI.CommandBars.UICommand() {Me.File, Me.Lista, Me.cmdSalva, Me.cmdAnnulla, Me.cmdElimina, Me.cmdInserisci, Me.cmdModifica, Me.cmdCambiaModello, Me.cmdEliminaModello, Me.UiCommand1, Me.MenuAbout, Me.cmdInviaFile, Me.UiCommand8, Me.cmdStampaLista, Me.cmdStampaGenerale, Me.cmdStampaModello, Me.cmdExportCSV, Me.cmdEliminaQuadro})
+        Me.uiCommandManagerStandard.Commands.AddRange(New Janus.Windows.UI.CommandBars.UICommand() {Me.File, Me.Lista, Me.cmdSalva, Me.cmdAnnulla, Me.cmdElimina, Me.cmdInserisci, Me.cmdModifica, Me.cmdCambiaModello, Me.cmdEliminaModello, Me.UiCommand1, Me.MenuAbout, Me.cmdInviaFile, Me.UiCommand8, Me.cmdStampaLista, Me.cmdStampaGenerale, Me.cmdStampaModello, Me.cmdExportCSV, Me.cmdEliminaQuadro, Me.cmdControllaAggiornamenti})
         Me.uiCommandManagerStandard.ContainerControl = Me
         Me.uiCommandManagerStandard.ContextMenus.AddRange(New Janus.Windows.UI.CommandBars.UIContextMenu() {Me.UiContextMenuRighi})
         Me.uiCommandManagerStandard.EditContextMenu.Key = ""
@@ -454,7 +456,7 @@ Partial Class frmModello
         '
         'MenuAbout
         '
-        Me.MenuAbout.Commands.AddRange(New Janus.Windows.UI.CommandBars.UICommand() {Me.UiCommand3})
+        Me.MenuAbout.Commands.AddRange(New Janus.Windows.UI.CommandBars.UICommand() {Me.UiCommand3, Me.cmdControllaAggiornamenti1})
         Me.MenuAbout.Key = "MenuAbout"
         Me.MenuAbout.Name = "MenuAbout"
         Me.MenuAbout.Text = "&?"
@@ -463,6 +465,17 @@ Partial Class frmModello
         '
         Me.UiCommand3.Key = "Informazioni Su..."
         Me.UiCommand3.Name = "UiCommand3"
+        '
+        'cmdControllaAggiornamenti1
+        '
+        Me.cmdControllaAggiornamenti1.Key = "Controlla Aggiornamenti"
+        Me.cmdControllaAggiornamenti1.Name = "cmdControllaAggiornamenti1"
+        '
+        'cmdControllaAggiornamenti
+        '
+        Me.cmdControllaAggiornamenti.Key = "Controlla Aggiornamenti"
+        Me.cmdControllaAggiornamenti.Name = "cmdControllaAggiornamenti"
+        Me.cmdControllaAggiornamenti.Text = "Controlla Aggiornamenti"
         '
         'cmdInviaFile
         '
@@ -1023,6 +1036,8 @@ Partial Class frmModello
     Friend WithEvents MenuAbout1 As Janus.Windows.UI.CommandBars.UICommand
     Friend WithEvents MenuAbout As Janus.Windows.UI.CommandBars.UICommand
     Friend WithEvents UiCommand3 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents cmdControllaAggiornamenti1 As Janus.Windows.UI.CommandBars.UICommand
+    Friend WithEvents cmdControllaAggiornamenti As Janus.Windows.UI.CommandBars.UICommand
     Friend WithEvents cmdInviaFile1 As Janus.Windows.UI.CommandBars.UICommand
     Friend WithEvents cmdInviaFile2 As Janus.Windows.UI.CommandBars.UICommand
     Friend WithEvents cmdInviaFile As Janus.Windows.UI.CommandBars.UICommand
