@@ -102,11 +102,16 @@ Module basModulo
     End Function
 
     ''' <summary>
-    ''' Apre un indirizzo web o un file con il programma associato dal sistema.
+    ''' Apre un indirizzo web o un file con il programma associato dal sistema (xdg-open fuori da
+    ''' Windows, dove Mono non apre gli indirizzi da sé).
     ''' </summary>
     Public Sub ApriLink(ByVal Link As String)
         On Error GoTo Errore
-        Process.Start(Link)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & Link.Replace("\", "/") & """")
+        Else
+            Process.Start(Link)
+        End If
         Exit Sub
 Errore:
         GestioneERRORE(Err.Number, Err.Description, "ApriLink " & Link, False)

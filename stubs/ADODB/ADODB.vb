@@ -252,12 +252,6 @@ Namespace ADODB
             End Get
         End Property
 
-        Public ReadOnly Property RecordCount As Integer
-            Get
-                Return rows.Count
-            End Get
-        End Property
-
         Public Sub MoveNext()
             If Changed.Count > 0 OrElse adding Then Update()
             pos += 1
