@@ -15,6 +15,8 @@ Friend Module Ambiente
     Friend Sub NuovoArchivio()
         ' As frmStart sets it before the licence check.
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        ' My.Application.Info describes the entry assembly: the program's, as when it runs.
+        GetType(ApplicationServices.ApplicationBase).GetField("m_AssemblyInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(MyProject.Application, New ApplicationServices.AssemblyInfo(GetType(frmStart).Assembly))
         For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
             f.Dispose()
         Next
@@ -54,13 +56,15 @@ Friend Module Ambiente
         Azioni.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) TypeOf f Is T, Sub(f) Azione(DirectCast(f, T))))
     End Sub
 
-    ''' <summary>When the file dialog opens, Percorso is typed in and confirmed.</summary>
+    ''' <summary>When the file dialog (or, with Nothing, any file dialog) opens, Percorso is typed in and confirmed.</summary>
     Friend Sub ScegliFile(ByVal Dialogo As FileDialog, ByVal Percorso As String)
-        Dim Campo = Function(Nome As String) GetType(FileDialog).GetField(Nome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Dialogo)
-        Azioni.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) f Is Campo("form"),
+        Const Privati = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim Proprietario = Function(f As Form) If(f.GetType().Name = "DialogForm", f.GetType().GetField("owner", Privati).GetValue(f), Nothing)
+        Azioni.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
+            Function(f) TypeOf Proprietario(f) Is FileDialog AndAlso (Dialogo Is Nothing OrElse Proprietario(f) Is Dialogo),
             Sub(f)
-                CType(Campo("fileNameComboBox"), ComboBox).Text = Percorso
-                CType(Campo("openSaveButton"), Button).PerformClick()
+                CType(GetType(FileDialog).GetField("fileNameComboBox", Privati).GetValue(Proprietario(f)), ComboBox).Text = Percorso
+                CType(GetType(FileDialog).GetField("openSaveButton", Privati).GetValue(Proprietario(f)), Button).PerformClick()
             End Sub))
     End Sub
 
@@ -111,10 +115,27 @@ Friend Module Ambiente
     End Function
 
     ''' <summary>The pages that the document prints.</summary>
-    Friend Function Pagine(ByVal Documento As Printing.PrintDocument) As Integer
-        Dim Anteprima As New Printing.PreviewPrintController
+    Friend Function Pagine(ByVal Documento As Drawing.Printing.PrintDocument) As Integer
+        Dim Anteprima As New Drawing.Printing.PreviewPrintController
         Documento.PrintController = Anteprima
         Documento.Print()
         Return Anteprima.GetPreviewPageInfo().Length
+    End Function
+
+    ''' <summary>Clicks the command with that key in a command bar or context menu, as the user does.</summary>
+    Friend Sub Comando(ByVal Barra As Object, ByVal Chiave As String)
+        Dim Strip = If(TypeOf Barra Is ToolStrip, Barra, Barra.GetType().GetField("Strip", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Barra))
+        Trova(CType(Strip, ToolStrip).Items, Chiave).PerformClick()
+    End Sub
+
+    Private Function Trova(ByVal Voci As ToolStripItemCollection, ByVal Chiave As String) As ToolStripItem
+        For Each Voce As ToolStripItem In Voci
+            If TypeOf Voce.Tag Is Janus.Windows.UI.CommandBars.UICommand AndAlso CType(Voce.Tag, Janus.Windows.UI.CommandBars.UICommand).Key = Chiave Then Return Voce
+            If TypeOf Voce Is ToolStripDropDownItem Then
+                Dim Trovata = Trova(CType(Voce, ToolStripDropDownItem).DropDownItems, Chiave)
+                If Trovata IsNot Nothing Then Return Trovata
+            End If
+        Next
+        Return Nothing
     End Function
 End Module

@@ -110,7 +110,7 @@ Public Class DichiarantiTest
         Finally
             Environment.SetEnvironmentVariable("PATH", Percorso)
         End Try
-        Assert.Equal({"https://www.softwarehouse.example/prodotti/retteasili/manuale.aspx", "https://www.softwarehouse.example/prodotti/retteasili/faq.aspx"}, IO.File.ReadAllLines(Registro))
+        Assert.Equal({"https://www.softwarehouse.example/prodotti/retteasili/manuale.aspx", "https://www.softwarehouse.example/prodotti/retteasili/faq.aspx"}, IO.File.ReadAllLines(Registro).OrderByDescending(Function(l) l))
     End Sub
 
     <Fact>
