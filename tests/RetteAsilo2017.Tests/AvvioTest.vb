@@ -17,6 +17,30 @@ Public Class AvvioTest
     End Sub
 
     <Fact>
+    Sub AvvioNormale_TrovaIlFileDatiEFinisceAllaLicenza()
+        ' The program as the user starts it, with settings of its own that name an empty data file.
+        Dim Dati = IO.Path.Combine(Cartella, "Avvio.mdb")
+        IO.File.WriteAllBytes(Dati, New Byte() {})
+        Dim Impostazioni = IO.Path.Combine(Cartella, ".mono/registry/CurrentUser/software/vb and vba program settings/retteasili2017/costanti")
+        IO.Directory.CreateDirectory(Impostazioni)
+        IO.File.WriteAllText(IO.Path.Combine(Impostazioni, "values.xml"), "<values><value name=""Connessione"" type=""string"">" & Dati & "</value></values>")
+        Dim Avvio As New ProcessStartInfo("mono", """" & GetType(frmStart).Assembly.Location & """") With {.UseShellExecute = False}
+        Avvio.EnvironmentVariables("HOME") = Cartella
+        Using Programma = Process.Start(Avvio)
+            Try
+                ' After 5 s the licence stand-in says no licence is active; OK ends the program.
+                Process.Start("xdotool", "search --sync --name ^Licenza$").WaitForExit(30000)
+                Process.Start("xdotool", "key Return").WaitForExit()
+                Assert.True(Programma.WaitForExit(10000))
+            Finally
+                If Not Programma.HasExited Then Programma.Kill()
+            End Try
+        End Using
+        ' The data file was never opened.
+        Assert.Equal(0, New IO.FileInfo(Dati).Length)
+    End Sub
+
+    <Fact>
     Sub ControlloAggiornamenti_AvvisaSoloDiUnaVersionePiuNuova()
         Dim Versione = IO.Path.Combine(Cartella, "versione.txt")
         ControlloAggiornamentoSito(True)
