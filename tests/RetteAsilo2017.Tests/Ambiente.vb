@@ -8,6 +8,7 @@ Friend Module Ambiente
     ' The texts of the message boxes shown, in order.
     Friend Messaggi As New List(Of String)
     Friend Cartella As String
+    Friend ReadOnly Versione As String = IO.Path.Combine(IO.Path.GetTempPath(), "RetteAsilo2017.Tests.versione.txt")
     Private Risposte As New Queue(Of DialogResult)
     Private Azioni As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Private WithEvents Risponditore As Timer
@@ -28,9 +29,10 @@ Friend Module Ambiente
         IO.Directory.CreateDirectory(Cartella)
         CartellaDtb = IO.Path.Combine(Cartella, "Dati2017.mdb")
         IO.File.WriteAllBytes(CartellaDtb, New Byte() {})
-        ' The update check on the declarant list finds the program's own version.
-        IO.File.WriteAllText(IO.Path.Combine(Cartella, "versione.txt"), MyProject.Application.Info.Version.ToString())
-        SaveSetting("RetteAsili2017", "Costanti", "Aggiornamento", New Uri(IO.Path.Combine(Cartella, "versione.txt")).AbsoluteUri)
+        ' The update check on the declarant list finds the program's own version. The setting
+        ' keeps one value: Mono may read a setting back before its new value is stored.
+        IO.File.WriteAllText(Versione, MyProject.Application.Info.Version.ToString())
+        SaveSetting("RetteAsili2017", "Costanti", "Aggiornamento", New Uri(Versione).AbsoluteUri)
         ConnessioneVista = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & CartellaDtb & ";Mode=ReadWrite|Share Deny None;Persist Security Info=False;"
         Base.ConnectionString = ConnessioneVista
         Base.CursorLocation = ADODB.CursorLocationEnum.adUseServer

@@ -42,7 +42,6 @@ Public Class AvvioTest
 
     <Fact>
     Sub ControlloAggiornamenti_AvvisaSoloDiUnaVersionePiuNuova()
-        Dim Versione = IO.Path.Combine(Cartella, "versione.txt")
         ControlloAggiornamentoSito(True)
         ControlloAggiornamentoSito(False)
         IO.File.WriteAllText(Versione, "1.1")

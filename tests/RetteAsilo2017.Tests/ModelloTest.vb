@@ -153,9 +153,12 @@ Public Class ModelloTest
         Dim Foglio = IO.Path.Combine(Cartella, "Righe.xml")
         ScegliFile(Nothing, Foglio)
         Comando(Modello.UiCommandBarMenu, "cmdExportCSV")
-        Dim Xml = IO.File.ReadAllText(Foglio)
-        Assert.Contains("ss:Name=""Righe""", Xml)
-        Assert.Contains(">RSSMRA85T10A562S<", Xml)
+        Dim Ss As XNamespace = "urn:schemas-microsoft-com:office:spreadsheet"
+        Dim Foglio1 = XDocument.Load(Foglio).Descendants(Ss + "Worksheet").Single()
+        Assert.Equal("Righe", Foglio1.Attribute(Ss + "Name").Value)
+        ' The captions, then the 45 rows.
+        Assert.Equal(46, Foglio1.Descendants(Ss + "Row").Count())
+        Assert.Equal("RSSMRA85T10A562S", Foglio1.Descendants(Ss + "Row").Last().Elements(Ss + "Cell").ElementAt(3).Value)
 
         Comando(Modello.UiCommandBarMenu, "cmdStampaModello")
         Assert.Equal(45, Righe().Count)
