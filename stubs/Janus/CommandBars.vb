@@ -216,13 +216,13 @@ Namespace Janus.Windows.UI.CommandBars
             Return item
         End Function
 
-        ' A missing (fully transparent) image takes no room beside the text.
+        ' A missing image (blank: of one flat colour) takes no room beside the text.
         Private Shared Function Blank(img As Image) As Boolean
             Dim b = TryCast(img, Bitmap)
             If b Is Nothing Then Return img Is Nothing
             For x = 0 To b.Width - 1
                 For y = 0 To b.Height - 1
-                    If b.GetPixel(x, y).A <> 0 Then Return False
+                    If b.GetPixel(x, y) <> b.GetPixel(0, 0) Then Return False
                 Next
             Next
             Return True

@@ -12,7 +12,9 @@ Namespace Janus.Windows.GridEX
         Inherits PrintDocument
 
         Private nextRow As Integer
+        Private page As Integer
         Private widths As Single()
+        Private turned As PaperSize
 
         Public Property GridEX As GridEX
         Public Property PageHeaderCenter As String = ""
@@ -26,69 +28,96 @@ Namespace Janus.Windows.GridEX
         Protected Overrides Sub OnBeginPrint(e As PrintEventArgs)
             MyBase.OnBeginPrint(e)
             nextRow = 0
+            page = 0
             widths = Nothing
+            ' Mono draws a landscape page on a portrait sheet (in the preview and on the printer):
+            ' for the print a wide paper of the same size stands for the landscape one.
+            If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso DefaultPageSettings.Landscape Then
+                Dim ps = DefaultPageSettings.PaperSize
+                DefaultPageSettings.PaperSize = New PaperSize(ps.PaperName, ps.Height, ps.Width)
+                DefaultPageSettings.Landscape = False
+                turned = ps
+            End If
         End Sub
 
+        Protected Overrides Sub OnEndPrint(e As PrintEventArgs)
+            MyBase.OnEndPrint(e)
+            If turned IsNot Nothing Then
+                DefaultPageSettings.PaperSize = turned
+                DefaultPageSettings.Landscape = True
+                turned = Nothing
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' Lays the page out in hundredths of an inch inside the margins (landscape when asked), with
+        ''' fixed row heights, so that every device gets the same pages; then maps it to the device.
+        ''' </summary>
         Protected Overrides Sub OnPrintPage(e As PrintPageEventArgs)
             MyBase.OnPrintPage(e)
+            page += 1
             Dim g = e.Graphics
-            Dim b = e.MarginBounds
-            If e.PageSettings.Landscape AndAlso e.PageBounds.Width < e.PageBounds.Height Then
-                ' Mono's pages stay portrait (the preview's, and the printer's after a landscape first
-                ' one): the table is laid out on the square that both shapes hold.
+            Dim b As RectangleF = e.MarginBounds
+            Dim ox = b.X, oy = b.Y, k = 1.0F, u = 1.0F
+            Dim printer = g.VisibleClipBounds.Width = 0
+            If printer AndAlso page > 1 AndAlso turned IsNot Nothing Then
+                ' Mono's printer turns the sheets after the first back to portrait: there the
+                ' landscape page is shrunk to the sheet's width.
                 Dim m = e.PageSettings.Margins
-                Dim side = e.PageBounds.Width
-                b = New Rectangle(m.Left, m.Top, side - m.Left - m.Right, side - m.Top - m.Bottom)
+                k = (Math.Min(e.PageBounds.Width, e.PageBounds.Height) - m.Left - m.Right) / b.Width
+                ox = m.Left
+                oy = m.Top
             End If
-            If g.VisibleClipBounds.Width = 0 Then
-                ' Mono's printer (its graphics has no clip) places text drawn in display units at the
-                ' wrong scale: there the page is drawn in points.
+            ' Mono's printer (its graphics has no clip) places text drawn in display units at the
+            ' wrong scale: there the page is drawn in points.
+            If printer Then
                 g.PageUnit = GraphicsUnit.Point
-                b = New Rectangle(CInt(b.X * 0.72), CInt(b.Y * 0.72), CInt(b.Width * 0.72), CInt(b.Height * 0.72))
+                u = 0.72F
             End If
-            Using f As New Font("Arial", 8), bold As New Font("Arial", 8, FontStyle.Bold), big As New Font("Arial", 12, FontStyle.Bold), pen As New Pen(Color.Gray)
+            Dim dx = Function(px As Single) (ox + (px - b.X) * k) * u
+            Dim dy = Function(py As Single) (oy + (py - b.Y) * k) * u
+            Dim measure = Function(t As String, f As Font) g.MeasureString(t, f).Width / (k * u)
+            Using f As New Font("Arial", 8 * k), bold As New Font("Arial", 8 * k, FontStyle.Bold), big As New Font("Arial", 12 * k, FontStyle.Bold), pen As New Pen(Color.Gray)
                 ' Text is cut to its cell and drawn at a point: Mono's printing loses text drawn in a
                 ' layout rectangle or under a clip.
-                Dim put = Sub(text As String, font As Font, r As RectangleF, align As TextAlignment)
-                              Dim w = g.MeasureString(text, font).Width
-                              If w > r.Width Then
-                                  Do While text.Length > 0 AndAlso g.MeasureString(text & "...", font).Width > r.Width
+                Dim put = Sub(text As String, font As Font, px As Single, py As Single, w As Single, h As Single, align As TextAlignment)
+                              Dim tw = measure(text, font)
+                              If tw > w Then
+                                  Do While text.Length > 0 AndAlso measure(text & "...", font) > w
                                       text = text.Substring(0, text.Length - 1)
                                   Loop
                                   text &= "..."
-                                  w = g.MeasureString(text, font).Width
+                                  tw = measure(text, font)
                               End If
-                              Dim x = If(align = TextAlignment.Near, r.X, If(align = TextAlignment.Far, r.Right - w, r.X + (r.Width - w) / 2))
-                              g.DrawString(text, font, Brushes.Black, x, r.Y + (r.Height - font.GetHeight(g)) / 2)
+                              Dim tx = If(align = TextAlignment.Near, px, If(align = TextAlignment.Far, px + w - tw, px + (w - tw) / 2))
+                              g.DrawString(text, font, Brushes.Black, dx(tx), dy(py) + (h * k * u - font.GetHeight(g)) / 2)
                           End Sub
-                Dim y As Single = b.Top
+                Dim y = b.Top
                 If PageHeaderCenter <> "" Then
-                    put(PageHeaderCenter, big, New RectangleF(b.Left, y, b.Width, big.GetHeight(g) * 2), TextAlignment.Center)
-                    y += big.GetHeight(g) * 2 + 6
+                    put(PageHeaderCenter, big, b.Left, y, b.Width, 30, TextAlignment.Center)
+                    y += 40
                 End If
-                Dim bottom As Single = b.Bottom
+                Dim bottom = b.Bottom
                 If PageFooterCenter <> "" Then
-                    bottom -= f.GetHeight(g) + 8
-                    put(PageFooterCenter, f, New RectangleF(b.Left, bottom + 6, b.Width, f.GetHeight(g) + 2), TextAlignment.Center)
+                    bottom -= 25
+                    put(PageFooterCenter, f, b.Left, bottom + 5, b.Width, 20, TextAlignment.Center)
                 End If
                 If GridEX Is Nothing Then Return
                 Dim cols = GridEX.RootTable.Columns
                 Dim count = GridEX.RowCount
                 ' Each column as wide as its widest text, then all zoomed to the page width.
                 If widths Is Nothing Then
-                    Dim natural = Enumerable.Range(0, cols.Count).Select(Function(i) 8 + Math.Max(g.MeasureString(cols(i).Caption, bold).Width,
-                    If(count = 0, 0, Enumerable.Range(0, count).Max(Function(r) g.MeasureString(GridEX.CellText(r, i), f).Width)))).ToArray()
+                    Dim natural = Enumerable.Range(0, cols.Count).Select(Function(i) 8 + Math.Max(measure(cols(i).Caption, bold),
+                        If(count = 0, 0, Enumerable.Range(0, count).Max(Function(r) measure(GridEX.CellText(r, i), f))))).ToArray()
                     Dim total = Math.Max(natural.Sum(), 1)
-                    widths = natural.Select(Function(w) CSng(w * b.Width / total)).ToArray()
+                    widths = natural.Select(Function(w) w * b.Width / total).ToArray()
                 End If
-                Dim rowH = f.GetHeight(g) + 4
+                Const rowH = 18
                 Dim drawRow = Sub(texts As String(), font As Font)
-                                  Dim x As Single = b.Left
+                                  Dim x = b.Left
                                   For i = 0 To texts.Length - 1
-                                      Dim r As New RectangleF(x, y, widths(i), rowH)
-                                      g.DrawRectangle(pen, r.X, r.Y, r.Width, r.Height)
-                                      r.Inflate(-3, 0)
-                                      put(texts(i), font, r, cols(i).Alignment)
+                                      g.DrawRectangle(pen, dx(x), dy(y), widths(i) * k * u, rowH * k * u)
+                                      put(texts(i), font, x + 3, y, widths(i) - 6, rowH, cols(i).Alignment)
                                       x += widths(i)
                                   Next
                                   y += rowH

@@ -45,6 +45,8 @@ Public Class CsvTest
 
         Assert.Equal({"1|AAAAAA99A99A999A|0|AAAAAA99A99A999A|2017|999999999"}, Importa(Esempio, True))
         Assert.Equal({"Creazione file ultimata.", "Import terminato."}, Messaggi)
+        Comando(MyProject.Forms.frmModello.UiCommandBarBottoni, "cmdSalva")
+        Assert.Equal({"1|AAAAAA99A99A999A|999999999"}, Leggi("SELECT * FROM RIGHE", "TIPORECORD", "CF_ISCRITTO", "SPESA_RIMB"))
     End Sub
 
     <Fact>
