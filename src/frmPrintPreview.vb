@@ -11,6 +11,8 @@ Public Class frmPrintPreview
     End Sub
 
     Private Sub cmdStampa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdStampa.Click
+        ' Sotto Mono l'anteprima lascia sul documento il proprio controller di stampa.
+        ppcAnteprima.Document.PrintController = New StandardPrintController
         ppcAnteprima.Document.Print()
     End Sub
 End Class
