@@ -137,6 +137,13 @@ End Namespace
 
 Namespace Janus.Windows.GridEX.EditControls
 
+    Friend Module Allineamenti
+        Friend Function Allineamento(value As GX.TextAlignment) As HorizontalAlignment
+            Return If(value = GX.TextAlignment.Near, HorizontalAlignment.Left,
+                      If(value = GX.TextAlignment.Center, HorizontalAlignment.Center, HorizontalAlignment.Right))
+        End Function
+    End Module
+
     Public Class EditBox
         Inherits TextBox
         Public Property VisualStyle As Global.Janus.Windows.GridEX.VisualStyle
@@ -178,14 +185,9 @@ Namespace Janus.Windows.GridEX.EditControls
             End Set
         End Property
 
-        Public Property TextAlignment As Global.Janus.Windows.GridEX.TextAlignment
-            Get
-                Return If(TextAlign = HorizontalAlignment.Left, GX.TextAlignment.Near,
-                          If(TextAlign = HorizontalAlignment.Center, GX.TextAlignment.Center, GX.TextAlignment.Far))
-            End Get
+        Public WriteOnly Property TextAlignment As Global.Janus.Windows.GridEX.TextAlignment
             Set(value As Global.Janus.Windows.GridEX.TextAlignment)
-                TextAlign = If(value = GX.TextAlignment.Near, HorizontalAlignment.Left,
-                               If(value = GX.TextAlignment.Center, HorizontalAlignment.Center, HorizontalAlignment.Right))
+                TextAlign = Allineamento(value)
             End Set
         End Property
 
@@ -234,14 +236,9 @@ Namespace Janus.Windows.GridEX.EditControls
         Public Property Numeric As Boolean
         Public Property VisualStyle As Global.Janus.Windows.GridEX.VisualStyle
 
-        Public Property TextAlignment As Global.Janus.Windows.GridEX.TextAlignment
-            Get
-                Return If(TextAlign = HorizontalAlignment.Left, GX.TextAlignment.Near,
-                          If(TextAlign = HorizontalAlignment.Center, GX.TextAlignment.Center, GX.TextAlignment.Far))
-            End Get
+        Public WriteOnly Property TextAlignment As Global.Janus.Windows.GridEX.TextAlignment
             Set(value As Global.Janus.Windows.GridEX.TextAlignment)
-                TextAlign = If(value = GX.TextAlignment.Near, HorizontalAlignment.Left,
-                               If(value = GX.TextAlignment.Center, HorizontalAlignment.Center, HorizontalAlignment.Right))
+                TextAlign = Allineamento(value)
             End Set
         End Property
 
