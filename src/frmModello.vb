@@ -424,8 +424,9 @@ Errorihandler:
         Else
             aRecordset.Open("SELECT * FROM FRONTESPIZIO WHERE ID=" & CLng(lblID.Text) & "", Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockOptimistic)
             ' The ID may no longer exist in FRONTESPIZIO, for example after a delete. In that case
-            ' the record is added again instead of failing.
+            ' the record is added again, under a new ID that the rows below are saved with.
             If aRecordset.EOF = True Then
+                lblID.Text = ""
                 aRecordset.AddNew()
             End If
         End If
@@ -500,6 +501,8 @@ Errorihandler:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " Salva", False) <> "N" Then
             Resume Next
         End If
+        Me.Cursor = Cursors.Default
+        Me.Enabled = True
     End Sub
     Public Sub RichiamaModelloEsistente(ByVal rmID As Long, ByVal NuovoSoststitutivo As Boolean)
         On Error GoTo Errorihandler

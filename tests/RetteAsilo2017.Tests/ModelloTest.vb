@@ -107,6 +107,25 @@ Public Class ModelloTest
     End Sub
 
     <Fact>
+    Sub Salva_FrontespizioScomparsoOErroreDelFileDati()
+        Dim Modello = Apri(0)
+        NuovaRiga(Modello, "BNCLRA90A41F205I", 100)
+        Comando(Modello.UiCommandBarBottoni, "cmdSalva")
+        ' The communication is gone from the data file: the save adds a new one, and the rows follow it.
+        Base.Execute("DELETE FROM FRONTESPIZIO")
+        Base.Execute("DELETE FROM RIGHE")
+        Comando(Modello.UiCommandBarBottoni, "cmdSalva")
+        Assert.Equal({"2"}, Leggi("SELECT ID FROM FRONTESPIZIO", "ID"))
+        Assert.Equal({"2"}, Leggi("SELECT ID FROM RIGHE", "ID"))
+        ' A data file error, and No to going on: the form can be used again.
+        Base.Execute("DROP TABLE RIGHE")
+        Rispondi(DialogResult.No)
+        Comando(Modello.UiCommandBarBottoni, "cmdSalva")
+        Assert.True(Modello.Enabled)
+        Assert.Equal(Cursors.Default, Modello.Cursor)
+    End Sub
+
+    <Fact>
     Sub Indietro_NoNonSalvaAnnullaResta()
         Dim Modello = Apri(0)
         NuovaRiga(Modello, "BNCLRA90A41F205I", 100)
