@@ -12,6 +12,9 @@ Public Class frmRiga
 
         ' Aggiungere le eventuali istruzioni di inizializzazione dopo la chiamata a InitializeComponent().
         Me.txtANNO_RIMB.Value = 2017L
+        ' The designer gives cmdCancel the DialogResult Cancel, which would close the dialog
+        ' whatever the answer to its question; cmdCancel_Click closes it itself.
+        Me.cmdCancel.DialogResult = Windows.Forms.DialogResult.None
     End Sub
 
     Public Sub Rigo(ByVal bModifica As Boolean)
@@ -171,7 +174,8 @@ errControllaDati:
                     Me.Dispose()
                 End If
             Case Else
-                Me.DialogResult = Windows.Forms.DialogResult.Cancel
+                ' Cancel stays on the form to go on editing.
+                Me.DialogResult = Windows.Forms.DialogResult.None
         End Select
     End Sub
 

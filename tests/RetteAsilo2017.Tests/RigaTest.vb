@@ -69,5 +69,17 @@ Public Class RigaTest
         Riga.cmdCancel.PerformClick()
         Assert.Equal("", Dato(0))
         Assert.Equal({"Salvare prima di uscire?"}, Messaggi)
+
+        ' Opened by the communication, Cancel to the question goes back to the edits, which OK saves.
+        Quando(Of frmRiga)(
+            Sub(f)
+                f.txtSPESA_RIMB.Value = 250
+                Rispondi(DialogResult.Cancel)
+                f.cmdCancel.PerformClick()
+                Quando(Of frmRiga)(Sub(g) g.cmdOK.PerformClick())
+            End Sub)
+        MyProject.Forms.frmRiga.Rigo(True)
+        MyProject.Forms.frmRiga.ShowDialog()
+        Assert.Equal("1|250", Dato(0) & "|" & Dato(6))
     End Sub
 End Class
