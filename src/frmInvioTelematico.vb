@@ -161,7 +161,7 @@ errGestione:
                             aCampi(11) = FormattaStringaCPosizionali(Rs1.Fields("SESSO").Value, 1, "AN") 'Maschio o femmina
                             aCampi(12) = FormattaStringaCPosizionali(Rs1.Fields("DATANASCITA").Value, 8, "DT") 'Data nascita
                             aCampi(13) = FormattaStringaCPosizionali(Rs1.Fields("COMUNENASCITA").Value, 40, "AN")  'comune nascita
-                            aCampi(14) = FormattaStringaCPosizionali(Rs1.Fields("PROVINCIANASCITA").Value, 2, "PN")  'Pr nascita
+                            aCampi(14) = FormattaStringaCPosizionali(Rs1.Fields("PROVINCIANASCITA").Value & "", 2, "PN")  'Pr nascita
                         Else
                             aCampi(6) = FormattaStringaCPosizionali(Rs1.Fields("RS").Value, 60, "AN") 'rs
                             aCampi(7) = FormattaStringaCPosizionali(Rs1.Fields("COMUNE").Value, 40, "AN") 'comune
@@ -175,13 +175,13 @@ errGestione:
                         End If
                         aCampi(15) = FormattaStringaCPosizionali(Rs1.Fields("TIPOSOGGETTO").Value, 1, "NU") 'Tipo Sogg
                         aCampi(16) = FormattaStringaCPosizionali(Rs.Fields("ANNO").Value, 4, "NU") 'Anno
-                        aCampi(17) = FormattaStringaCPosizionali(Rs1.Fields("INTERMEDIARIOCF").Value, 16, "AN") 'Cod Intermediario
+                        aCampi(17) = FormattaStringaCPosizionali(Rs1.Fields("INTERMEDIARIOCF").Value & "", 16, "AN") 'Cod Intermediario
                         If Trim(aCampi(17)) <> "" Then
                             aCampi(18) = FormattaStringaCPosizionali(Rs.Fields("TIPO_IMPEGNO").Value, 1, "NU") 'Tipo impegno
                         Else
                             aCampi(18) = Space(1) 'Tipo impegno
                         End If
-                        aCampi(19) = FormattaStringaCPosizionali(Rs1.Fields("EMAIL").Value, 100, "AN") 'email
+                        aCampi(19) = FormattaStringaCPosizionali(Rs1.Fields("EMAIL").Value & "", 100, "AN") 'email
                         aCampi(20) = Space(1438) 'Filler
                         aCampi(21) = "A"
                         Stringa = ""
@@ -323,7 +323,7 @@ errGestione:
                             aCampi(11) = FormattaStringaCPosizionali(Rs1.Fields("SESSO").Value, 1, "AN") 'Maschio o femmina
                             aCampi(12) = FormattaStringaCPosizionali(Rs1.Fields("DATANASCITA").Value, 8, "DT") 'Data nascita
                             aCampi(13) = FormattaStringaCPosizionali(Rs1.Fields("COMUNENASCITA").Value, 40, "AN")  'comune nascita
-                            aCampi(14) = FormattaStringaCPosizionali(Rs1.Fields("PROVINCIANASCITA").Value, 2, "PN")  'Pr nascita
+                            aCampi(14) = FormattaStringaCPosizionali(Rs1.Fields("PROVINCIANASCITA").Value & "", 2, "PN")  'Pr nascita
                         Else
                             aCampi(6) = FormattaStringaCPosizionali(Rs1.Fields("RS").Value, 60, "AN") 'rs
                             aCampi(7) = FormattaStringaCPosizionali(Rs1.Fields("COMUNE").Value, 40, "AN") 'comune
@@ -337,13 +337,13 @@ errGestione:
                         End If
                         aCampi(15) = FormattaStringaCPosizionali(Rs1.Fields("TIPOSOGGETTO").Value, 1, "NU") 'Tipo Sogg
                         aCampi(16) = FormattaStringaCPosizionali(Rs.Fields("ANNO").Value, 4, "NU") 'Anno
-                        aCampi(17) = FormattaStringaCPosizionali(Rs1.Fields("INTERMEDIARIOCF").Value, 16, "AN") 'Cod Intermediario
+                        aCampi(17) = FormattaStringaCPosizionali(Rs1.Fields("INTERMEDIARIOCF").Value & "", 16, "AN") 'Cod Intermediario
                         If Trim(aCampi(17)) <> "" Then
                             aCampi(18) = FormattaStringaCPosizionali(Rs.Fields("TIPO_IMPEGNO").Value, 1, "NU") 'Tipo impegno
                         Else
                             aCampi(18) = Space(1) 'Tipo impegno
                         End If
-                        aCampi(19) = FormattaStringaCPosizionali(Rs1.Fields("EMAIL").Value, 100, "AN") 'email
+                        aCampi(19) = FormattaStringaCPosizionali(Rs1.Fields("EMAIL").Value & "", 100, "AN") 'email
                         aCampi(20) = Space(1438) 'Filler
                         aCampi(21) = "A"
                         Stringa = ""
@@ -377,6 +377,11 @@ errGestione:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " cmdTelematico_Click") <> "N" Then
             Resume Next
         End If
+        If F IsNot Nothing Then F.Close()
+        Me.UseWaitCursor = False
+        Cursor = Cursors.Default
+        lblAttesa.Visible = False
+        Me.Enabled = True
 
     End Sub
 
