@@ -73,6 +73,8 @@ Public NotInheritable Class frmStart
             Me.Enabled = True
             openfiledialogDatabase.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData)
             openfiledialogDatabase.ShowDialog()
+            ' Disabled again, so that a click cannot run this procedure again during the licence check.
+            Me.Enabled = False
 
             ' Cancelling the dialog leaves FileName at its preset "Dati2017.mdb" with no folder,
             ' so that case ends the program; any chosen file comes back as a full path.
