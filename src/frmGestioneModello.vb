@@ -124,11 +124,11 @@ Public Class frmGestioneModello
                             End If
                         End If
                     End If
-                End If
 
-                If IsDBNull(.Fields("INTERMEDIARIOCF").Value) = False Then txtINTERMEDIARIOCF.Text = .Fields("INTERMEDIARIOCF").Value
-                If IsDBNull(.Fields("TIPOSOGGETTO").Value) = False Then cmbTIPOSOGGETTO.SelectedValue = .Fields("TIPOSOGGETTO").Value
-                If IsDBNull(.Fields("EMAIL").Value) = False Then txtEMAIL.Text = .Fields("EMAIL").Value
+                    If IsDBNull(.Fields("INTERMEDIARIOCF").Value) = False Then txtINTERMEDIARIOCF.Text = .Fields("INTERMEDIARIOCF").Value
+                    If IsDBNull(.Fields("TIPOSOGGETTO").Value) = False Then cmbTIPOSOGGETTO.SelectedValue = .Fields("TIPOSOGGETTO").Value
+                    If IsDBNull(.Fields("EMAIL").Value) = False Then txtEMAIL.Text = .Fields("EMAIL").Value
+                End If
 
                 .Close()
             End With
@@ -268,6 +268,7 @@ Exit_Sub:
                 txtNOME.Text = ""
                 txtDATANASCITA.Text = ""
                 txtCOMUNENASCITA.Text = ""
+                txtPRNASCITA.Text = ""
             End If
 
             ' The intermediary code is optional and is checked only when it is not blank.
