@@ -62,6 +62,7 @@ Public Class frmImportaCSV
     End Sub
 
     Private Sub cmdImporta_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdImporta.Click
+        On Error GoTo Errorihandler
         Dim PathOpen As String = My.Application.Info.DirectoryPath & "\"
         Dim FileToOpen As String
         Dim DatiCsv As New Csv()
@@ -142,6 +143,7 @@ Public Class frmImportaCSV
         Me.UseWaitCursor = False
         MsgBox("Import terminato.", MsgBoxStyle.Information, Me.Text)
         Exit Sub
+Errorihandler:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text + " ImportaH", False) <> "N" Then
             Resume Next
         End If
