@@ -102,6 +102,9 @@ errGestione:
         Dim j As Integer
         Dim Stringa As String
         Dim a As Integer
+        ' Set when the user goes on after an error in a communication's records, which then is
+        ' not marked as sent.
+        Dim ErroreModello As Boolean
 
         If VersioneDemo() Then
             Exit Sub
@@ -128,6 +131,7 @@ errGestione:
             rptcListaModelli.Row = i
             Riga = rptcListaModelli.SelectedItems(0).GetRow
             If Riga.Cells(0).Value = True Then
+                ErroreModello = False
                 NomeFile = FileName & "\ASI2017_" & FormattaDataFile(FormatDateTime(Now, DateFormat.ShortDate)) & "_" & Riga.Cells(2).Value
                 If File.Exists(NomeFile) Then
                     File.Delete(NomeFile)
@@ -352,7 +356,7 @@ errGestione:
                         Next
                         F.WriteLine(Stringa)
 
-                        Rs.Fields("INVIATO").Value = True
+                        If Not ErroreModello Then Rs.Fields("INVIATO").Value = True
                         Rs.Update()
                     End If
                     Rs1.Close()
@@ -375,6 +379,7 @@ errGestione:
         Exit Sub
 errGestione:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " cmdTelematico_Click") <> "N" Then
+            ErroreModello = True
             Resume Next
         End If
         If F IsNot Nothing Then F.Close()
