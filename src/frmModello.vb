@@ -50,10 +50,8 @@ Public Class frmModello
     Private Sub frmModello_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If ControllaUscita = True Then
-            ' AbortRetryIgnore (2) plus OkCancel (1) gives 3, the value of YesNoCancel, so the box
-            ' shows Yes, No and Cancel. Case Else therefore handles No: the form closes without
-            ' saving.
-            Select Case MsgBox("Salvo le modifiche?", MsgBoxStyle.Question + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.OkCancel, Me.Text)
+            ' Case Else handles No: the form closes without saving.
+            Select Case MsgBox("Salvo le modifiche?", MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel, Me.Text)
                 Case MsgBoxResult.Yes
                     Salva()
                     If InviaFile = True Then
