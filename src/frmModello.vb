@@ -95,7 +95,7 @@ Public Class frmModello
                 If IsDBNull(aRecordset.Fields("Persona").Value) = False Then
                     ' For a natural person the name is COGNOME followed by NOME. Otherwise it is
                     ' RS. If COGNOME is null, the text starts with a space.
-                    If CBool(aRecordset.Fields("Persona").Value) Then   'flag Persona fisica
+                    If aRecordset.Fields("Persona").Value Then   'flag Persona fisica
                         If IsDBNull(aRecordset.Fields("COGNOME").Value) = False Then
                             lblRagioneSociale.Text = aRecordset.Fields("COGNOME").Value
                         End If
@@ -193,7 +193,7 @@ Errorihandler:
                     On Error Resume Next
                     ' With Resume Next, a failed read of the selection leaves Selezione as
                     ' Nothing, and the command ends.
-                    Dim Selezione As Janus.Windows.GridEX.GridEXRow = CType(rptcRighe.SelectedItems(0), GridEXSelectedItem).GetRow
+                    Dim Selezione As Janus.Windows.GridEX.GridEXRow = rptcRighe.SelectedItems(0).GetRow
                     If Selezione Is Nothing Then Exit Sub
                     Err.Clear()
 
@@ -300,7 +300,7 @@ Errorihandler:
 
         ElseIf aModifica = True Then
             If rptcRighe.RecordCount > 0 Then
-                Selezione = CType(rptcRighe.SelectedItems(0), GridEXSelectedItem).GetRow
+                Selezione = rptcRighe.SelectedItems(0).GetRow
                 With Selezione
                     .BeginEdit()
                     For nCampo = 0 To rptcRighe.RootTable.Columns.Count - 1
@@ -324,7 +324,7 @@ Errorihandler:
     Private Sub EliminaRiga()
         On Error GoTo Errorihandler
         Dim Selezione As GridEXRow
-        Selezione = CType(rptcRighe.SelectedItems(0), GridEXSelectedItem).GetRow
+        Selezione = rptcRighe.SelectedItems(0).GetRow
         On Error Resume Next
         ' Salva skips rows whose RowState is Deleted, so a deleted row is removed from the
         ' database on the next save.
@@ -352,7 +352,7 @@ Errorihandler:
             ' The loop always deletes the first row and refetches, until the grid is empty.
             Do While (rptcRighe.RowCount > 0)
                 rptcRighe.Row = 0
-                Dim Selezione As GridEXRow = CType(rptcRighe.SelectedItems(0), GridEXSelectedItem).GetRow
+                Dim Selezione As GridEXRow = rptcRighe.SelectedItems(0).GetRow
                 Selezione.Delete()
                 rptcRighe.Refetch()
             Loop
@@ -382,7 +382,7 @@ Errorihandler:
         SvuotaDati()
 
         Dim Selezione As GridEXRow
-        Selezione = CType(rptcRighe.SelectedItems(0), GridEXSelectedItem).GetRow
+        Selezione = rptcRighe.SelectedItems(0).GetRow
 
         For nCampo As Integer = 0 To rptcRighe.RootTable.Columns.Count - 1
             If IsDBNull(Selezione.Cells(nCampo).Value) = False Then

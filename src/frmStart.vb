@@ -16,7 +16,7 @@ Public NotInheritable Class frmStart
         Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.TimeSeparator = ":"
 
         ' Imposta il testo delle informazioni sulla versione dell'applicazione
-        Version.Text = "Versione: " & CStr(My.Application.Info.Version.Major) & "." & CStr(My.Application.Info.Version.Minor)
+        Version.Text = "Versione: " & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor
 
         ' Le informazioni sul copyright sono ricavate dalle informazioni di assembly
         Copyright.Text = My.Application.Info.Copyright
