@@ -33,18 +33,18 @@ Public Class frmGestioneModello
     Private Sub SalvaDatiAnagrafici()
         ' Sex code sent to SalvaAZIENDE: "M" by default, "F" when checked, and always "" for a
         ' non-person, even when F is checked.
-        Dim X1 As String = "M"
+        Dim Sesso As String = "M"
 
         If optSessoF.Checked = True Then
-            X1 = "F"
+            Sesso = "F"
         End If
 
         If optPersona2.Checked = True Then
-            X1 = ""
+            Sesso = ""
         End If
 
         ' An empty selection gives CInt(Nothing) = 0, which is stored as the first subject type.
-        SalvaAZIENDE(txtCF.Text, optPersona1.Checked, txtCOGNOME.Text, txtNOME.Text, X1, txtDATANASCITA.Text, txtCOMUNENASCITA.Text, txtPRNASCITA.Text, txtRS.Text, txtCOMUNE.Text, txtPR.Text, txtINTERMEDIARIOCF.Text, CInt(cmbTIPOSOGGETTO.SelectedValue), txtEMAIL.Text)
+        SalvaAZIENDE(txtCF.Text, optPersona1.Checked, txtCOGNOME.Text, txtNOME.Text, Sesso, txtDATANASCITA.Text, txtCOMUNENASCITA.Text, txtPRNASCITA.Text, txtRS.Text, txtCOMUNE.Text, txtPR.Text, txtINTERMEDIARIOCF.Text, CInt(cmbTIPOSOGGETTO.SelectedValue), txtEMAIL.Text)
     End Sub
 
     ''' <summary>
@@ -64,12 +64,12 @@ Public Class frmGestioneModello
     Private Sub frmGestioneModello_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' When GestioneERRORE returns anything other than "N", Resume Next continues at the
         ' statement after the failing one, so the remaining fields still load.
-        On Error GoTo Exit_Sub
+        On Error GoTo Errorihandler
 
-        Dim rsR2 As New ADODB.Recordset
+        Dim rsAzienda As New ADODB.Recordset
 
         If CodAnaAzienda <> "" Then
-            With rsR2
+            With rsAzienda
                 .Open(CreaComando("SELECT * FROM AZIENDE WHERE CodiceAz=?", CodAnaAzienda), , ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
 
                 If Not .EOF Then
@@ -135,7 +135,7 @@ Public Class frmGestioneModello
         End If
 
         Exit Sub
-Exit_Sub:
+Errorihandler:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " EseguiProgramma", False) <> "N" Then
             Resume Next
         End If

@@ -88,7 +88,7 @@ errGestione:
     Private Sub cmdTelematico_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTelematico.Click
 
         On Error GoTo errGestione
-        Dim FileName As String = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
+        Dim Cartella As String = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
         Dim NomeFile As String = ""
         Dim Riga As GridEXRow
         Dim F As StreamWriter
@@ -115,11 +115,11 @@ errGestione:
         End If
 
         With FolderBrowserDialogFileTelematico
-            .SelectedPath = FileName
+            .SelectedPath = Cartella
             If .ShowDialog() = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
-            FileName = .SelectedPath
+            Cartella = .SelectedPath
         End With
 
         Me.UseWaitCursor = True
@@ -132,7 +132,7 @@ errGestione:
             Riga = rptcListaModelli.SelectedItems(0).GetRow
             If Riga.Cells(0).Value = True Then
                 ErroreModello = False
-                NomeFile = FileName & "\ASI2017_" & FormattaDataFile(FormatDateTime(Now, DateFormat.ShortDate)) & "_" & Riga.Cells(2).Value
+                NomeFile = Cartella & "\ASI2017_" & FormattaDataFile(FormatDateTime(Now, DateFormat.ShortDate)) & "_" & Riga.Cells(2).Value
                 If File.Exists(NomeFile) Then
                     File.Delete(NomeFile)
                 End If
@@ -481,13 +481,13 @@ errGestione:
                 If Trim(Stringa) = "" Then
                     Stringa = "0"
                 End If
-                Dim Pippo As String
+                Dim Formato As String
                 Dim i As Integer
-                Pippo = ""
+                Formato = ""
                 For i = 1 To 11
-                    Pippo = Pippo & "0"
+                    Formato = Formato & "0"
                 Next
-                FormattaStringaCPosizionali = Format(CLng(Stringa), Pippo)
+                FormattaStringaCPosizionali = Format(CLng(Stringa), Formato)
             Case "DT"
                 If Not IsDate(Stringa) Then
                     Stringa = "00000000"
@@ -506,13 +506,13 @@ errGestione:
                 If Trim(Stringa) = "" Then
                     Stringa = "0"
                 End If
-                Dim Pippo As String
+                Dim Formato As String
                 Dim i As Integer
-                Pippo = ""
+                Formato = ""
                 For i = 1 To 4
-                    Pippo = Pippo & "0"
+                    Formato = Formato & "0"
                 Next
-                FormattaStringaCPosizionali = Format(CLng(Stringa), Pippo)
+                FormattaStringaCPosizionali = Format(CLng(Stringa), Formato)
             Case "NU"
                 If Trim(Stringa) = "" Then
                     Stringa = "0"
@@ -520,13 +520,13 @@ errGestione:
                 If Len(Stringa) > Lung Then
                     Stringa = Strings.Right(Stringa, Lung)
                 End If
-                Dim Pippo As String
+                Dim Formato As String
                 Dim i As Integer
-                Pippo = ""
+                Formato = ""
                 For i = 1 To Lung
-                    Pippo = Pippo & "0"
+                    Formato = Formato & "0"
                 Next
-                FormattaStringaCPosizionali = Format(CLng(Stringa), Pippo)
+                FormattaStringaCPosizionali = Format(CLng(Stringa), Formato)
             Case "PN"
                 If Len(Stringa) > Lung Then
                     Stringa = Strings.Left(Stringa, Lung)

@@ -255,7 +255,7 @@ Errorihandler:
             Resume Next
         End If
     End Sub
-    Private Sub rptcLista_RowDoubleClick(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.RowActionEventArgs) Handles rptcRighe.RowDoubleClick
+    Private Sub rptcRighe_RowDoubleClick(ByVal sender As Object, ByVal e As Janus.Windows.GridEX.RowActionEventArgs) Handles rptcRighe.RowDoubleClick
         If rptcRighe.RowCount <> 0 Then
             RiempiDati()
             If Dato(1) <> Nothing Then
@@ -502,27 +502,27 @@ Errorihandler:
         Me.Cursor = Cursors.Default
         Me.Enabled = True
     End Sub
-    Public Sub RichiamaModelloEsistente(ByVal rmID As Long, ByVal NuovoSoststitutivo As Boolean)
+    Public Sub RichiamaModelloEsistente(ByVal rmID As Long, ByVal NuovoSostitutivo As Boolean)
         On Error GoTo Errorihandler
 
-        Dim appo As String
+        Dim FiltroID As String
         Dim QSQL As String
         Dim aRecordset As Recordset
-        Dim aRecordsetPadre As Recordset
+        Dim aRecordsetRighe As Recordset
         Dim Selezione As Janus.Windows.GridEX.GridEXRow
-        appo = " WHERE ID=" & rmID & ""
+        FiltroID = " WHERE ID=" & rmID & ""
 
         aRecordset = New Recordset
-        aRecordsetPadre = New Recordset
+        aRecordsetRighe = New Recordset
 
         Cursor.Current = Cursors.WaitCursor
 
-        aRecordset.Open("SELECT * FROM FRONTESPIZIO " & appo & "", Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockReadOnly)
+        aRecordset.Open("SELECT * FROM FRONTESPIZIO " & FiltroID & "", Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockReadOnly)
 
         If aRecordset.EOF = False Then
             ' A new replacement copy keeps lblID empty, so the next Salva creates a new
             ' frontispiece and stores the loaded rows under the new ID.
-            If NuovoSoststitutivo = False Then
+            If NuovoSostitutivo = False Then
                 lblID.Text = aRecordset.Fields("ID").Value
             End If
 
@@ -548,11 +548,11 @@ Errorihandler:
         ' grid stays unbound and dsRighe has no RIGHE table.
         If TipoModello <> "2" Then
 
-            aRecordsetPadre.Open("SELECT * FROM RIGHE " & appo & "", Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockReadOnly)
+            aRecordsetRighe.Open("SELECT * FROM RIGHE " & FiltroID & "", Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockReadOnly)
 
             ' This is the Fill overload that takes an ADODB recordset and copies its rows into the
             ' RIGHE table of dsRighe.
-            daRighe.Fill(dsRighe, aRecordsetPadre, "RIGHE")
+            daRighe.Fill(dsRighe, aRecordsetRighe, "RIGHE")
             rptcRighe.SetDataBinding(dsRighe, "RIGHE")
 
         End If
