@@ -160,7 +160,6 @@ Errorihandler:
     End Sub
 
     Private Function ControllaDati() As Boolean
-        Dim rsAz As New ADODB.Recordset
 
         ControllaDati = True
 
@@ -433,12 +432,8 @@ Errorihandler:
     ''' "31/02/2000" is cleared.
     ''' </summary>
     Private Sub txtDATA_LostFocus(sender As Object, e As EventArgs) Handles txtDATANASCITA.LostFocus
-        Dim MiaCaption As String
-
         ' The cast requires every handled sender to be a MaskedEditBox.
-        MiaCaption = CType(sender, Janus.Windows.GridEX.EditControls.MaskedEditBox).Name
-
-        Select Case MiaCaption
+        Select Case CType(sender, Janus.Windows.GridEX.EditControls.MaskedEditBox).Name
             Case "txtDATANASCITA"
                 If IsDate(txtDATANASCITA.Text) = False Then
                     txtDATANASCITA.Text = ""

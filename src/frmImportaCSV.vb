@@ -63,7 +63,6 @@ Public Class frmImportaCSV
 
     Private Sub cmdImporta_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdImporta.Click
         On Error GoTo Errorihandler
-        Dim PathOpen As String = My.Application.Info.DirectoryPath & "\"
         Dim FileToOpen As String
         Dim DatiCsv As New Csv()
         Dim success As Boolean
@@ -104,9 +103,6 @@ Public Class frmImportaCSV
         UiStatusBar1.Panels(1).ProgressBarMinValue = 0
         UiStatusBar1.Panels(1).ProgressBarValue = 0
 
-        Dim i As Long = 0
-        Dim Ciclo As Long = 0
-        Dim ValoreTipoRecord As String = "0"
 
         For j = 0 To Rows - 1
             ' Clears the previous row's values so none carry over into this row.

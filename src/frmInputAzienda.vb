@@ -9,7 +9,6 @@ Public Class frmInputAzienda
 
         'carica nella listbox Lista le aziende prese dalla tabella Azienda 
         Dim rsAzienda As New ADODB.Recordset
-        Dim rsProvincia As New ADODB.Recordset
         Dim r As Janus.Windows.GridEX.GridEXRow
         Me.Cursor = Cursors.WaitCursor
         Me.Enabled = False

@@ -240,10 +240,8 @@ Errorihandler:
 
             Case "cmdExportCSV"
 
-                Dim Nomequadro As String
-                Nomequadro = "Righe"
                 If rptcRighe.RowCount <> 0 Then
-                    Call EsportaCSVJanus(rptcRighe, Nomequadro)
+                    Call EsportaCSVJanus(rptcRighe, "Righe")
                 Else
                     Exit Sub
                 End If
@@ -271,7 +269,6 @@ Errorihandler:
         On Error GoTo Errorihandler
 
         Dim Selezione As GridEXRow
-        Dim i As Integer = 0
         Dim nCampo As Integer
         Dim NomeTabella As String = ""
         If aModifica = False Then
@@ -506,10 +503,8 @@ Errorihandler:
         On Error GoTo Errorihandler
 
         Dim FiltroID As String
-        Dim QSQL As String
         Dim aRecordset As Recordset
         Dim aRecordsetRighe As Recordset
-        Dim Selezione As Janus.Windows.GridEX.GridEXRow
         FiltroID = " WHERE ID=" & rmID & ""
 
         aRecordset = New Recordset
