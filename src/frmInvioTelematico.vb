@@ -406,7 +406,7 @@ errGestione:
     Private Function FormattaDataFile(ByVal DData As String) As String
         If Trim(DData) <> "" Then
             If IsDate(DData) Then
-                FormattaDataFile = CStr(DateAndTime.Year(CDate(DData))) & Format(DateAndTime.Month(CDate(DData)), "00") & Format(DateAndTime.Day(CDate(DData)), "00")
+                FormattaDataFile = DateAndTime.Year(CDate(DData)) & Format(DateAndTime.Month(CDate(DData)), "00") & Format(DateAndTime.Day(CDate(DData)), "00")
             Else
                 FormattaDataFile = "00000000"
             End If
